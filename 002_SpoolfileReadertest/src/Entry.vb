@@ -10,7 +10,7 @@ Module Entry
             ' Case-sensitive match: "/open" in other casing becomes the file path itself.
             Select Case Args(0).CompareTo("/Open")
                 Case 0
-                    InputValue = Args(1)
+                    If Args.GetUpperBound(0) > 0 Then InputValue = Args(1) Else InputValue = ""
                 Case Else
                     InputValue = Args(0)
             End Select

@@ -31,6 +31,18 @@ Public Class SpoolfileReaderTests
     End Sub
 
     <Fact>
+    Public Sub StartWithOpenSwitchAndNoFileShowsFormWithEmptyPath()
+        Dim CloseForm As EventHandler = Sub() Windows.Forms.Application.OpenForms(0).Close()
+        AddHandler Windows.Forms.Application.Idle, CloseForm
+        Try
+            Main(New String() {"/Open"})
+        Finally
+            RemoveHandler Windows.Forms.Application.Idle, CloseForm
+        End Try
+        Assert.Equal("", InputValue)
+    End Sub
+
+    <Fact>
     Public Sub CountsOnlyPageContentRecords()
         ' devmode of 5 bytes, the five page kinds, then the page offset records.
         Dim SpoolFileName As String = WriteSpoolFile(3, 5, 1, 12, 9, 8, 10, 4, 11, 4, 12, 8, 13, 8, 14, 8)
