@@ -32,7 +32,7 @@ Public Class SpoolfileReaderTests
 
     <Fact>
     Public Sub StartWithOpenSwitchAndNoFileShowsFormWithEmptyPath()
-        Dim CloseForm As EventHandler = Sub() Windows.Forms.Application.OpenForms(0).Close()
+        Dim CloseForm As EventHandler = Sub() If Windows.Forms.Application.OpenForms.Count > 0 Then Windows.Forms.Application.OpenForms(0).Close()
         AddHandler Windows.Forms.Application.Idle, CloseForm
         Try
             Main(New String() {"/Open"})
